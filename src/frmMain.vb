@@ -37,17 +37,22 @@ Public Class frmMain
             lResult = EasyPOD.WriteData(m_Pod, bConfigBlk(0), nConfigLen, lReturn)
 
             'Read Response
-            lResult = EasyPOD.ReadData(m_Pod, bConfigResp(0), 20, lReturn)
+            If lResult = 0 Then lResult = EasyPOD.ReadData(m_Pod, bConfigResp(0), 20, lReturn)
 
-            'Convert and Show in Hex
-            txbGetUIDh.Text = EasyPOD.ByteToHex(bConfigResp)
+            ' A failed write or read, or a reply too short to hold the UID, is no UID.
+            If lResult <> 0 OrElse lReturn < 8 Then
+                MsgBox("No response", MsgBoxStyle.Critical)
+            Else
+                'Convert and Show in Hex
+                txbGetUIDh.Text = EasyPOD.ByteToHex(bConfigResp)
 
-            'Convert and Show in Dec
-            Dim UID As UInt32
-            ' Reads bytes 4 to 7 of the response in the machine's byte order, little-endian on
-            ' Windows: bytes 01 02 03 04 give &H04030201, shown as 67305985.
-            UID = BitConverter.ToUInt32(bConfigResp, 4)
-            txbGetUIDd.Text = UID
+                'Convert and Show in Dec
+                Dim UID As UInt32
+                ' Reads bytes 4 to 7 of the response in the machine's byte order, little-endian on
+                ' Windows: bytes 01 02 03 04 give &H04030201, shown as 67305985.
+                UID = BitConverter.ToUInt32(bConfigResp, 4)
+                txbGetUIDd.Text = UID
+            End If
         End If
 
         'Disconnet POD

@@ -51,9 +51,12 @@ Public Class JobsTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub GetUID_WithNoReader_ShowsNotConnectedYet()
-        Environment.SetEnvironmentVariable("RD200_UID", Nothing)
+    ' A UID of two bytes makes the reader's reply too short to hold a UID.
+    <Theory>
+    <InlineData(Nothing, "Not connected yet")>
+    <InlineData("0A0B", "No response")>
+    Public Sub GetUID_WithNoReaderOrNoFullReply_ShowsTheError(ByVal Uid As String, ByVal Message As String)
+        Environment.SetEnvironmentVariable("RD200_UID", Uid)
         Using Window As New frmMain(), Dismiss As New System.Windows.Forms.Timer With {.Interval = 100}
             Dim Box As Form = Nothing
             AddHandler Dismiss.Tick, Sub()
@@ -64,7 +67,7 @@ Public Class JobsTests
             Dismiss.Start()
             Click(Window, "btnGetUID")
             Assert.NotNull(Box)
-            Assert.Contains(Box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), Function(f) "Not connected yet".Equals(f.GetValue(Box)))
+            Assert.Contains(Box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), Function(f) Message.Equals(f.GetValue(Box)))
             Assert.Equal("", Window.Controls("txbGetUIDh").Text)
             Assert.Equal("", Window.Controls("txbGetUIDd").Text)
         End Using
